@@ -20,7 +20,7 @@ Public Class frmmod
         OpenFileDialog1.Title = "Please select the Mod Preview picture"
         OpenFileDialog1.ShowDialog()
         ' If no file is chosen, LastIndexOf returns -1 and Remove(0, 0) leaves the name unchanged.
-        Dim lastslash As Integer = OpenFileDialog1.FileName.LastIndexOf("\")
+        Dim lastslash As Integer = OpenFileDialog1.FileName.LastIndexOf(Path.DirectorySeparatorChar)
         txtmodpic.Text = OpenFileDialog1.FileName.Remove(0, lastslash + 1)
         If OpenFileDialog1.FileName = "" Then txtmodpic.Text = ""
     End Sub
@@ -248,7 +248,7 @@ Public Class frmmod
             ' runs.
             Dim mydir() As String = Directory.GetDirectories(tempfolder & "Mods", "*.*")
             For Each itemname As String In mydir
-                Dim foldername As String = itemname.Substring(itemname.LastIndexOf("\") + 1)
+                Dim foldername As String = itemname.Substring(itemname.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                 If foldername <> modname Then
                     Try
                         My.Computer.FileSystem.DeleteDirectory(tempfolder & "Mods\" & foldername, FileIO.DeleteDirectoryOption.DeleteAllContents)
