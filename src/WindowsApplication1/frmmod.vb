@@ -261,6 +261,9 @@ Public Class frmmod
         End If
         frmmain.lblstatus.Text = "Finished"
         frmmain.btncompare.Enabled = True
+        btncreatemod.Enabled = True
+        btnfnd.Enabled = True
+        brnclosefrm.Enabled = True
     End Sub
 
     Private Sub txtmodname_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtmodname.Leave
