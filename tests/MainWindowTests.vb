@@ -21,29 +21,18 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub SelectSourceFolderShowsAndSavesIt()
+    Public Sub SelectFoldersShowsAndSavesThem()
         Ui.Run(
             Sub()
                 Dim scene As New Scene()
+                Dim chosen = scene.Lists & "\"
+                scene.Main.btntemp.Enabled = False
+                scene.Main.btncompare.Enabled = False
                 scene.Main.FolderBrowserDialog1.SelectedPath = scene.Lists
                 scene.Main.btnsource.PerformClick()
-                Assert.Equal(scene.Lists & "\", scene.Main.srcfolder.Text)
-                Assert.Equal(scene.Lists & "\", GetSetting("modchecker", "Source", "Path"))
-                Assert.Equal(scene.Lists & "\", sourcefolder)
-                Assert.True(scene.Main.btntemp.Enabled)
-            End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub SelectTempFolderShowsAndSavesIt()
-        Ui.Run(
-            Sub()
-                Dim scene As New Scene()
-                scene.Main.FolderBrowserDialog1.SelectedPath = scene.Lists
                 scene.Main.btntemp.PerformClick()
-                Assert.Equal(scene.Lists & "\", scene.Main.tmpfolder.Text)
-                Assert.Equal(scene.Lists & "\", GetSetting("modchecker", "Temp", "Path"))
-                Assert.Equal(scene.Lists & "\", tempfolder)
+                Assert.Equal({chosen, chosen, chosen}, {scene.Main.srcfolder.Text, GetSetting("modchecker", "Source", "Path"), sourcefolder})
+                Assert.Equal({chosen, chosen, chosen}, {scene.Main.tmpfolder.Text, GetSetting("modchecker", "Temp", "Path"), tempfolder})
                 Assert.True(scene.Main.btncompare.Enabled)
             End Sub)
     End Sub
