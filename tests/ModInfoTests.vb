@@ -68,6 +68,19 @@ Public Class ModInfoTests
     End Sub
 
     <Fact>
+    Public Sub CreateSinglePakModOfNoFiles()
+        Ui.Run(
+            Sub()
+                Dim scene As New Scene()
+                Dim modInfo = scene.OpenModInfo()
+                scene.Main.ListBox1.Items.Clear()
+                modInfo.btncreatemod.PerformClick()
+                Assert.True(File.Exists(scene.ModFile("UnNamedMod", "Game", "GameData.pak")))
+                Assert.Equal("Finished", scene.Main.lblstatus.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CreateLooseFilesMod()
         Ui.Run(
             Sub()

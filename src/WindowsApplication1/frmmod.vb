@@ -124,8 +124,8 @@ Public Class frmmod
                 .Value = 0
                 .Maximum = 1000
                 ' Spreads the 1000 progress units over the file count. For example, 250 files give
-                ' a step of 4.
-                .Step = 1000 / filecounting
+                ' a step of 4. With no files to pack, the step is 1000.
+                .Step = 1000 / Math.Max(filecounting, 1)
                 .Refresh()
             End With
 
@@ -136,7 +136,8 @@ Public Class frmmod
             ev.ProcessFile = New ICSharpCode.SharpZipLib.Core.ProcessFileHandler(AddressOf ProcessFile)
             z.CreateEmptyDirectories = 1
             ' Only the Game folder is packed, recursing into subfolders with no file or folder
-            ' filter.
+            ' filter. It is made first, as an empty list leaves it missing.
+            My.Computer.FileSystem.CreateDirectory(tempfolder & "Mods\" & modname & "\Game")
             z.CreateZip(pakfile, tempfolder & "\Mods\" & modname & "\Game", True, "", "")
             z = Nothing
             ev = Nothing
