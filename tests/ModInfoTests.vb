@@ -112,6 +112,11 @@ Public Class ModInfoTests
                     Assert.Contains("MyMod/Game/GameData.pak", zip.Cast(Of ZipEntry).Select(Function(e) e.Name))
                     Assert.All(zip.Cast(Of ZipEntry), Sub(e) Assert.StartsWith("MyMod/", e.Name))
                 End Using
+                File.Delete(Path.Combine(scene.Root, "MyMod.zip"))
+                scene.OpenModInfo()
+                Ui.Answer = DialogResult.Cancel
+                modInfo.btncreatemod.PerformClick()
+                Assert.False(File.Exists(Path.Combine(scene.Root, "MyMod.zip")))
             End Sub)
     End Sub
 

@@ -12,13 +12,15 @@ Imports ICSharpCode.SharpZipLib.Zip
 Friend Module Ui
     ''' <summary>The texts of the dialogs answered so far in this test.</summary>
     Friend Shown As New List(Of String)
+    ''' <summary>How the next dialogs are answered; a test may change it midway.</summary>
+    Friend Answer As DialogResult
 
     Sub Run(body As Action, Optional answer As DialogResult = DialogResult.OK)
         Dim failure As Exception = Nothing
         Dim worker As New Thread(
             Sub()
                 Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
-                AddHandler timer.Tick, Sub() AnswerDialog(answer)
+                AddHandler timer.Tick, Sub() AnswerDialog(Ui.Answer)
                 timer.Start()
                 Try
                     body()
@@ -31,6 +33,7 @@ Friend Module Ui
                 Next
             End Sub)
         Shown.Clear()
+        Ui.Answer = answer
         worker.SetApartmentState(ApartmentState.STA)
         worker.Start()
         worker.Join()

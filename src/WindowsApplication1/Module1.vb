@@ -227,9 +227,9 @@ Module Module1
     End Function
     Public Function Repack()
         frmmod.SaveFileDialog1.Title = "Save Mod Distribution File As..."
-        frmmod.SaveFileDialog1.ShowDialog()
+        ' Nothing is written when the dialog is cancelled, even if FileName still holds an earlier choice.
+        If frmmod.SaveFileDialog1.ShowDialog() <> DialogResult.OK Then Return Nothing
         Dim modfile As String = frmmod.SaveFileDialog1.FileName
-        ' A cancelled dialog leaves FileName empty, and nothing is written.
         If frmmod.SaveFileDialog1.FileName = "" Then Return Nothing
         Dim cpt As Integer = 0
         For Each filecount In Directory.GetFiles(tempfolder & "\Mods\" & modname, "*.*", SearchOption.AllDirectories)
