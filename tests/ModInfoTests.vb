@@ -50,6 +50,7 @@ Public Class ModInfoTests
                 Dim modInfo = scene.OpenModInfo()
                 modInfo.txtmodname.Text = "MyMod"
                 modInfo.txtmodversion.Value = 1.5D
+                modInfo.txtmoddesc.Text = "Fast & <light>"
                 modInfo.OpenFileDialog1.FileName = Picture(scene)
                 modInfo.btnfnd.PerformClick()
                 modInfo.btncreatemod.PerformClick()
@@ -59,7 +60,7 @@ Public Class ModInfoTests
                 Assert.True(File.Exists(scene.ModFile("MyMod", "Game", "Levels", "map.txt")))
                 Assert.False(File.Exists(scene.ModFile("MyMod", "Game", "Objects", "changed.txt")))
                 Assert.Equal({"<?xml version=""1.0"" encoding=""utf-8""?>",
-                              "<Mod Name=""MyMod"" Version = ""1.5"" Screenshot=""shot.jpg"" Description=""No Description"" url=""www.crymod.com""/>"},
+                              "<Mod Name=""MyMod"" Version = ""1.5"" Screenshot=""shot.jpg"" Description=""Fast &amp; &lt;light&gt;"" url=""www.crymod.com""/>"},
                              File.ReadAllLines(scene.ModFile("MyMod", "info.xml")))
                 Assert.True(File.Exists(scene.ModFile("MyMod", "shot.jpg")))
                 Assert.False(Directory.Exists(Path.Combine(scene.Temp, "pakfiles")))

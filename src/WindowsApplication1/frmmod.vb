@@ -228,14 +228,13 @@ Public Class frmmod
         End If
         RTB11.Text = ""
         If txtmodpic.Text = "Select Your Picture" Then txtmodpic.Text = ""
-        ' Field values are inserted without escaping, so a double quote in any of them ends its
-        ' attribute early. The form label asks users not to type them.
+        ' Field values are escaped, so quotes, ampersands and angle brackets keep info.xml well formed.
         RTB11.AppendText("<?xml version=""1.0"" encoding=""utf-8""?>" & vbNewLine)
-        RTB11.AppendText("<Mod Name=""" & txtmodname.Text & """ ")
+        RTB11.AppendText("<Mod Name=""" & System.Security.SecurityElement.Escape(txtmodname.Text) & """ ")
         RTB11.AppendText("Version = """ & mike & """ ")
-        RTB11.AppendText("Screenshot=""" & txtmodpic.Text & """ ")
-        RTB11.AppendText("Description=""" & txtmoddesc.Text & """ ")
-        RTB11.AppendText("url=""" & txtmodurl.Text & """/>")
+        RTB11.AppendText("Screenshot=""" & System.Security.SecurityElement.Escape(txtmodpic.Text) & """ ")
+        RTB11.AppendText("Description=""" & System.Security.SecurityElement.Escape(txtmoddesc.Text) & """ ")
+        RTB11.AppendText("url=""" & System.Security.SecurityElement.Escape(txtmodurl.Text) & """/>")
         ' Saved as plain text so no RTF markup gets into the XML.
         RTB11.SaveFile(Newfolder & "info.xml", RichTextBoxStreamType.PlainText)
 
