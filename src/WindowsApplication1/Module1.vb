@@ -87,8 +87,8 @@ Module Module1
             frmmain.prgbar.Value = 0
             frmmain.prgbar.Maximum = 6000
             ' Each extracted file steps the bar once; for 300 entries, 6000 / 300 gives a step of
-            ' 20.
-            frmmain.prgbar.Step = 6000 / numofentries
+            ' 20. A pak with no entries gives a step of 6000.
+            frmmain.prgbar.Step = 6000 / Math.Max(numofentries, 1)
             events.ProcessFile = AddressOf ProcessFile
             fz.CreateEmptyDirectories = True
             fz.ExtractZip(zipfile, tempfolder & "pakfiles", "")

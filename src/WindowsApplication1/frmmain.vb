@@ -107,7 +107,7 @@ Public Class frmmain
         prgbar.Value = 0
 
 
-        appPathFilename = appPathFilename & "\"
+        If Not appPathFilename.EndsWith("\") Then appPathFilename = appPathFilename & "\"
 
 
         GetMD5Files(appPathFilename & "standard.md5")
@@ -177,8 +177,8 @@ Public Class frmmain
         Try
             tempfolder = GetSetting("modchecker", "Temp", "Path")
             tmpfolder.Text = tempfolder
-            ' Compare is enabled only when a source path was also restored.
-            If sourcefolder = vbNullString Then
+            ' Compare is enabled only when both the source and the temp path were restored.
+            If sourcefolder = vbNullString Or tempfolder = vbNullString Then
 
             Else
             btncompare.Enabled = True

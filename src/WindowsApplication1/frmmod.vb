@@ -80,7 +80,7 @@ Public Class frmmod
                     Else
                         newtest = "Game\" & newtest
                     End If
-                    My.Computer.FileSystem.CopyFile(frmmain.ListBox1.Items(i), Newfolder & newtest)
+                    My.Computer.FileSystem.CopyFile(frmmain.ListBox1.Items(i), Newfolder & newtest, True)
                 End If
             Next
 
@@ -195,7 +195,7 @@ Public Class frmmod
                     Else
                         newtest = "Game\" & newtest
                     End If
-                    My.Computer.FileSystem.CopyFile(frmmain.ListBox1.Items(i), Newfolder & newtest)
+                    My.Computer.FileSystem.CopyFile(frmmain.ListBox1.Items(i), Newfolder & newtest, True)
                 End If
             Next
         End If
