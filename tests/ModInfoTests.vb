@@ -35,9 +35,9 @@ Public Class ModInfoTests
         Ui.Run(
             Sub()
                 Thread.CurrentThread.CurrentCulture = New CultureInfo("de-DE")
-                mike = Nothing
+                modversion = Nothing
                 My.MyProject.Forms.frmmod.txtmodversion.Value = 1.5D
-                Assert.Equal("1.5", mike)
+                Assert.Equal("1.5", modversion)
             End Sub)
     End Sub
 

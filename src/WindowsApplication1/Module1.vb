@@ -17,8 +17,8 @@ Module Module1
     Friend zpatch As Integer
     Friend Newfolder As String
     Friend modname As String
-    Friend mike As String
-    Friend mike2 As String
+    Friend modversion As String
+    Friend modversiontext As String
     Friend appPathFilename As String
 
     ''' <summary>

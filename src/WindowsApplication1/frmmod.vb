@@ -26,11 +26,11 @@ Public Class frmmod
     End Sub
 
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtmodversion.ValueChanged
-        mike2 = txtmodversion.Value.ToString
-        If mike2.Contains(",") Then
-            mike = mike2.Replace(",", ".")
+        modversiontext = txtmodversion.Value.ToString
+        If modversiontext.Contains(",") Then
+            modversion = modversiontext.Replace(",", ".")
         Else
-            mike = mike2
+            modversion = modversiontext
         End If
     End Sub
 
@@ -220,18 +220,18 @@ Public Class frmmod
         frmmain.btncreatemod.Enabled = False
         ' Forces a dot as the decimal separator so info.xml is the same under any culture. For
         ' example, "1,5" becomes "1.5".
-        mike2 = txtmodversion.Value.ToString
-        If mike2.Contains(",") Then
-            mike = mike2.Replace(",", ".")
+        modversiontext = txtmodversion.Value.ToString
+        If modversiontext.Contains(",") Then
+            modversion = modversiontext.Replace(",", ".")
         Else
-            mike = mike2
+            modversion = modversiontext
         End If
         RTB11.Text = ""
         If txtmodpic.Text = "Select Your Picture" Then txtmodpic.Text = ""
         ' Field values are escaped, so quotes, ampersands and angle brackets keep info.xml well formed.
         RTB11.AppendText("<?xml version=""1.0"" encoding=""utf-8""?>" & vbNewLine)
         RTB11.AppendText("<Mod Name=""" & System.Security.SecurityElement.Escape(txtmodname.Text) & """ ")
-        RTB11.AppendText("Version = """ & mike & """ ")
+        RTB11.AppendText("Version = """ & modversion & """ ")
         RTB11.AppendText("Screenshot=""" & System.Security.SecurityElement.Escape(txtmodpic.Text) & """ ")
         RTB11.AppendText("Description=""" & System.Security.SecurityElement.Escape(txtmoddesc.Text) & """ ")
         RTB11.AppendText("url=""" & System.Security.SecurityElement.Escape(txtmodurl.Text) & """/>")
