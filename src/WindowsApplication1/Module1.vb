@@ -9,7 +9,7 @@ Namespace WindowsApplication1
 Module Module1
     Friend tempfolder As String
     Friend sourcefolder As String
-    Friend filecount As String
+    Friend foundfile As String
     Friend TextLine As String
     Friend MD5File As String
     Friend MD5Hash As String
@@ -60,8 +60,8 @@ Module Module1
 
 
         frmmain.lblstatus.Text = "Scanning for Pak files"
-        For Each filecount In Directory.GetFiles(sourcefolder, "*.pak")
-            Dim zipfile As String = filecount
+        For Each foundfile In Directory.GetFiles(sourcefolder, "*.pak")
+            Dim zipfile As String = foundfile
 
             Dim s As ZipInputStream = New ZipInputStream(File.OpenRead(zipfile))
 
@@ -77,7 +77,7 @@ Module Module1
 
             s.Close()    ' Ensure file is closed/flushed
 
-            frmmain.lblstatus.Text = "Extracting " & filecount
+            frmmain.lblstatus.Text = "Extracting " & foundfile
             frmmain.Refresh()
 
 
@@ -96,7 +96,7 @@ Module Module1
 
         Next
         frmmain.lblstatus.Text = ""
-        filecount = Nothing
+        foundfile = Nothing
         Return Nothing
     End Function
     ''' <summary>
@@ -232,7 +232,7 @@ Module Module1
         Dim modfile As String = frmmod.SaveFileDialog1.FileName
         If frmmod.SaveFileDialog1.FileName = "" Then Return Nothing
         Dim cpt As Integer = 0
-        For Each filecount In Directory.GetFiles(tempfolder & "\Mods\" & modname, "*.*", SearchOption.AllDirectories)
+        For Each foundfile In Directory.GetFiles(tempfolder & "\Mods\" & modname, "*.*", SearchOption.AllDirectories)
             cpt += 1
 
         Next

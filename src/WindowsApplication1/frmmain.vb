@@ -69,7 +69,7 @@ Public Class frmmain
 
             Dim pakcount As Integer = 0
             ' Only .pak files at the top level of the source folder are counted.
-            For Each filecount In System.IO.Directory.GetFiles(sourcefolder, "*.pak")
+            For Each foundfile In System.IO.Directory.GetFiles(sourcefolder, "*.pak")
                 pakcount = pakcount + 1
 
             Next

@@ -116,7 +116,7 @@ Public Class frmmod
             Dim pakfile As String = tempfolder & "\Mods\GameData.pak"
             Dim filecounting As Integer = 0
 
-            For Each filecount In System.IO.Directory.GetFiles(tempfolder & "\Mods\" & modname & "\", "*.*", SearchOption.AllDirectories)
+            For Each foundfile In System.IO.Directory.GetFiles(tempfolder & "\Mods\" & modname & "\", "*.*", SearchOption.AllDirectories)
                 filecounting = filecounting + 1
             Next
 
