@@ -25,7 +25,7 @@ Public Class frmmod
         If OpenFileDialog1.FileName = "" Then txtmodpic.Text = ""
     End Sub
 
-    Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtmodversion.ValueChanged
+    Private Sub txtmodversion_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtmodversion.ValueChanged
         modversiontext = txtmodversion.Value.ToString
         If modversiontext.Contains(",") Then
             modversion = modversiontext.Replace(",", ".")
