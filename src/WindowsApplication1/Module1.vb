@@ -138,10 +138,8 @@ Module Module1
             Do While objReader.Peek() <> -1
                 ' TextLine is cleared after each line, so it holds only the current line.
                 TextLine &= objReader.ReadLine()
-                Dim b As String
-                b = TextLine
                 Dim x() As String
-                x = b.Split(",")
+                x = TextLine.Split(",")
                 'loop through the data
                 Dim i As Integer
                 For i = 0 To UBound(x)

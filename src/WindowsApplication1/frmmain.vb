@@ -138,15 +138,10 @@ Public Class frmmain
 
 
         Dim sFile As String
-        Dim sCleaningThos As String
-        Dim sValue As String
         ' After the deletions, whatever remains under pakfiles is treated as altered and listed in
         ' ListBox1, the "Final List of Altered Files".
         For Each sFile In System.IO.Directory.GetFiles(tempfolder & "pakfiles", "*.*", System.IO.SearchOption.AllDirectories)
 
-            sValue = sFile
-
-            sCleaningThos = sValue.Substring(sValue.LastIndexOf("\") + 1)
             ListBox1.Items.Add(sFile)
 
         Next

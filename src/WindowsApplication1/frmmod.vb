@@ -133,8 +133,8 @@ Public Class frmmod
             frmmain.lblstatus.Refresh()
             Dim ev As New ICSharpCode.SharpZipLib.Zip.FastZipEvents
             Dim z As New ICSharpCode.SharpZipLib.Zip.FastZip(ev)
-            ev.ProcessFile = New ICSharpCode.SharpZipLib.Core.ProcessFileHandler(AddressOf ProcessFile)
-            z.CreateEmptyDirectories = 1
+            ev.ProcessFile = AddressOf ProcessFile
+            z.CreateEmptyDirectories = True
             ' Only the Game folder is packed, recursing into subfolders with no file or folder
             ' filter. It is made first, as an empty list leaves it missing.
             My.Computer.FileSystem.CreateDirectory(tempfolder & "Mods\" & modname & "\Game")
