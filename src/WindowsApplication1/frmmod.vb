@@ -72,15 +72,15 @@ Public Class frmmod
                     ' Drops the first tempfolder.Length + 9 characters of each listed path, so
                     ' every entry must start with tempfolder plus nine more characters. A shorter
                     ' path makes Remove throw.
-                    Dim newtest = path.Remove(0, tempfolder.Length + 9)
+                    Dim modfilepath = path.Remove(0, tempfolder.Length + 9)
                     ' Entries whose remainder starts with Bin32 go under a Bin32 folder and all
                     ' others go under Game.
-                    If newtest.StartsWith("Bin32") Then
-                        newtest = "Bin32\" & newtest
+                    If modfilepath.StartsWith("Bin32") Then
+                        modfilepath = "Bin32\" & modfilepath
                     Else
-                        newtest = "Game\" & newtest
+                        modfilepath = "Game\" & modfilepath
                     End If
-                    My.Computer.FileSystem.CopyFile(frmmain.ListBox1.Items(i), Newfolder & newtest, True)
+                    My.Computer.FileSystem.CopyFile(frmmain.ListBox1.Items(i), Newfolder & modfilepath, True)
                 End If
             Next
 
@@ -189,13 +189,13 @@ Public Class frmmod
             For i = 0 To maxnumofitems
                 If My.Computer.FileSystem.FileExists(frmmain.ListBox1.Items(i)) Then
                     Dim path = frmmain.ListBox1.Items(i).ToString
-                    Dim newtest = path.Remove(0, tempfolder.Length + 9)
-                    If newtest.StartsWith("Bin32") Then
-                        newtest = "Bin32\" & newtest
+                    Dim modfilepath = path.Remove(0, tempfolder.Length + 9)
+                    If modfilepath.StartsWith("Bin32") Then
+                        modfilepath = "Bin32\" & modfilepath
                     Else
-                        newtest = "Game\" & newtest
+                        modfilepath = "Game\" & modfilepath
                     End If
-                    My.Computer.FileSystem.CopyFile(frmmain.ListBox1.Items(i), Newfolder & newtest, True)
+                    My.Computer.FileSystem.CopyFile(frmmain.ListBox1.Items(i), Newfolder & modfilepath, True)
                 End If
             Next
         End If
